@@ -1,0 +1,1 @@
+#define IDH_TOPIC1 1234
