@@ -11,10 +11,11 @@ Namespace HtmlHelp.Daltebex
             ''' <summary>
             ''' Each overload fixes how the last argument is marshalled: an Integer goes by value, a
             ''' String goes as a pointer to text, and the class types go as a pointer to their
-            ''' fields. Auto picks the Unicode entry point on current Windows.
+            ''' fields. Auto picks the Unicode entry point on current Windows. The Integer overload
+            ''' passes its help file as a plain pointer, as Sync and CloseAll pass Nothing.
             ''' </summary>
             Public Declare Auto Function HtmlHelp Lib "hhctrl.ocx" (ByVal hwnd As HandleRef, _
-               ByVal helpFile As String, ByVal command As Integer, ByVal param As Integer) As Int32
+               <MarshalAs(UnmanagedType.LPTStr)> ByVal helpFile As String, ByVal command As Integer, ByVal param As Integer) As Int32
             Public Declare Auto Function HtmlHelp Lib "hhctrl.ocx" (ByVal hwnd As HandleRef, _
                ByVal helpFile As String, ByVal command As Integer, ByVal param As String) As Int32
             Public Declare Auto Function HtmlHelp Lib "hhctrl.ocx" (ByVal hwnd As HandleRef, _
