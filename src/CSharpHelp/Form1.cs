@@ -364,9 +364,14 @@ namespace CSharpHelp
 		private void buttonDisplayContextID_Click(object sender, System.EventArgs e)
 		{
 			string helpFile = textBoxHelpFile.Text;
-			// uint.Parse throws on empty or non-numeric text, on negative values and on values
-			// above 4294967295, and nothing here catches it. The default "1234" becomes 1234.
-			uint topicID = uint.Parse(textBoxContextID.Text);
+			// uint.TryParse refuses empty or non-numeric text, negative values and values above
+			// 4294967295; the dialog then says so and shows no help. The default "1234" becomes 1234.
+			uint topicID;
+			if (!uint.TryParse(textBoxContextID.Text, out topicID))
+			{
+				MessageBox.Show(this, "The context ID must be a whole number from 0 to 4294967295.", Text);
+				return;
+			}
 			// Passing null makes the wrapper create its own Control for the handle, so this form
 			// does not own the Help window.
 			Daltebex.HtmlHelp.DisplayContextHelp(null, helpFile, topicID);

@@ -103,9 +103,14 @@ Public Class Form1
             ' is needed to use buttonDisplayContextID with the MAINPAGE symbol.
             helpfile = Me.textBoxHelpFile.Text
             ' Val reads only the leading number and gives 0 for empty or non-numeric text, so
-            ' "12abc" becomes 12. CInt then rounds "12.5" to 12 and throws OverflowException above
-            ' Integer.MaxValue.
-            context = CInt(Val(Me.textBoxContextID.Text))
+            ' "12abc" becomes 12. CInt then rounds "12.5" to 12; a number outside Integer's range
+            ' is reported and shows no help.
+            Try
+                context = CInt(Val(Me.textBoxContextID.Text))
+            Catch ex As OverflowException
+                MessageBox.Show(Me, "The context ID must be between -2147483648 and 2147483647.", Me.Text)
+                Exit Sub
+            End Try
             ' This is the only handler that passes Nothing as the owner and does not go through
             ' Help.ShowHelp.
             Daltebex.HtmlHelp.DisplayContextHelp(Nothing, helpfile, context)

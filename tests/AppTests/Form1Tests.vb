@@ -10,9 +10,20 @@ Public Class Form1Tests
         Return log
     End Function
 
+    ''' <summary>
+    ''' Caption of the last message box that the click raised, which a timer closes.
+    ''' </summary>
+    Private Shared message As String
+
     Private Shared Function ClickContextID(ByVal text As String) As String
         Dim log As String = NewLog()
-        Using form As New HtmlHelp.Form1()
+        message = Nothing
+        Using form As New HtmlHelp.Form1(), timer As New Timer With {.Interval = 100, .Enabled = True}
+            AddHandler timer.Tick, Sub()
+                                       For Each open As Form In Application.OpenForms
+                                           If open IsNot form Then message = open.Text : open.Close() : Return
+                                       Next
+                                   End Sub
             form.Show()
             form.Controls.Find("textBoxContextID", True)(0).Text = text
             CType(form.Controls.Find("buttonDisplayContextID", True)(0), Button).PerformClick()
@@ -25,6 +36,12 @@ Public Class Form1Tests
         Assert.Equal("HtmlHelp help.chm 15 1234" & vbLf, ClickContextID("1234"))
         Assert.Equal("HtmlHelp help.chm 15 12" & vbLf, ClickContextID("12abc"))
         Assert.Equal("HtmlHelp help.chm 15 0" & vbLf, ClickContextID(""))
+    End Sub
+
+    <Fact>
+    Public Sub DisplayContextIDReportsANumberOutsideIntegersRange()
+        Assert.Equal("", ClickContextID("99999999999"))
+        Assert.Equal("HTML Help Example", message)
     End Sub
 
     <Fact>

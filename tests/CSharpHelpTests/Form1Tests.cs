@@ -18,11 +18,23 @@ namespace CSharpHelpTests
 			return log;
 		}
 
+		/// <summary>
+		/// Caption of the last message box that the click raised, which a timer closes.
+		/// </summary>
+		private static string message;
+
 		private static string ClickContextID(string text)
 		{
 			string log = NewLog();
+			message = null;
 			using (var form = new CSharpHelp.Form1())
+			using (var timer = new Timer { Interval = 100, Enabled = true })
 			{
+				timer.Tick += (sender, e) =>
+				{
+					foreach (Form open in Application.OpenForms)
+						if (open != form) { message = open.Text; open.Close(); return; }
+				};
 				form.Show();
 				form.Controls.Find("textBoxContextID", true)[0].Text = text;
 				((Button)form.Controls.Find("buttonDisplayContextID", true)[0]).PerformClick();
@@ -37,9 +49,10 @@ namespace CSharpHelpTests
 		}
 
 		[Fact]
-		public void DisplayContextIDRefusesText()
+		public void DisplayContextIDReportsTextThatIsNoNumber()
 		{
-			Assert.Throws<FormatException>(() => ClickContextID("abc"));
+			Assert.Equal("", ClickContextID("abc"));
+			Assert.Equal("HTML Help Example", message);
 		}
 
 		[Fact]
