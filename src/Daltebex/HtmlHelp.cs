@@ -316,7 +316,7 @@ namespace Daltebex
 			/// <summary>
 			/// Same fields in the same order as KEYWORD.
 			/// </summary>
-			[StructLayout(LayoutKind.Sequential)]
+			[StructLayout(LayoutKind.Sequential, CharSet=CharSet.Auto)]
 			public class ALINK
 			{
 				public int cbStruct;
