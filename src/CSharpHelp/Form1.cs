@@ -331,7 +331,6 @@ namespace CSharpHelp
 		private void buttonDisplayTopic_Click(object sender, System.EventArgs e)
 		{
 			string helpFile = textBoxHelpFile.Text;
-			string topic = textBoxTopic.Text;
 			Help.ShowHelp(this, helpFile, HelpNavigator.Topic, textBoxTopic.Text);
 		}
 
