@@ -82,11 +82,7 @@ Namespace HtmlHelp.Daltebex
             End Class 'KEYWORD
             <StructLayout(LayoutKind.Sequential, CharSet:=CharSet.Auto)> _
             Public Class [ALINK]
-               ''' <summary>
-               ''' ALINK has the same fields as KEYWORD, one for one, so both have the same size.
-               ''' Change the two layouts together.
-               ''' </summary>
-               Public cbStruct As Integer = Marshal.SizeOf(GetType(KEYWORD))
+               Public cbStruct As Integer = Marshal.SizeOf(GetType(ALINK))
                Public fReserved As Boolean
                Public pszKeywords As String
                Public pszUrl As String
