@@ -28,7 +28,7 @@ Namespace HtmlHelp.Daltebex
                ByVal helpFile As String, ByVal command As Integer, ByVal param As POPUP) As Int32
             Public Structure RECT
                Public left, top, right, bottom As Integer
-               Public Sub RECT(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer)
+               Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal right As Integer, ByVal bottom As Integer)
                   Me.left = left
                   Me.top = top
                   Me.right = right
@@ -37,7 +37,7 @@ Namespace HtmlHelp.Daltebex
             End Structure
             Public Structure POINT
                Public x, y As Integer
-               Public Sub POINT(ByVal x As Integer, ByVal y As Integer)
+               Public Sub New(ByVal x As Integer, ByVal y As Integer)
                   Me.x = x
                   Me.y = y
                End Sub
